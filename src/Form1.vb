@@ -213,8 +213,8 @@ Public Class Form1
             ' folder.
             Dim processInfo As ProcessStartInfo = New ProcessStartInfo("DATA\quickbms.exe")
             ' -o lets the extractor overwrite files that already exist in the output folder. The
-            ' quotes keep paths that contain spaces as single arguments.
-            processInfo.Arguments = "-o DATA\script.bms " & Chr(34) & UbuntuTextBox1.Text & Chr(34) & " " & Chr(34) & UbuntuTextBox2.Text & Chr(34)
+            ' quotes keep each path as one argument, with its spaces and backslashes.
+            processInfo.Arguments = "-o " & Chr(34) & "DATA\script.bms" & Chr(34) & " " & Chr(34) & UbuntuTextBox1.Text & Chr(34) & " " & Chr(34) & UbuntuTextBox2.Text & Chr(34)
             processInfo.CreateNoWindow = True
             processInfo.WindowStyle = ProcessWindowStyle.Hidden
             Dim Proces As New Process()
@@ -259,7 +259,7 @@ Public Class Form1
         Dim processInfo As ProcessStartInfo = New ProcessStartInfo("DATA\quickbms.exe")
         ' -r writes the extracted folder's files back into the data file, -w opens that file for
         ' writing, and -Y answers the extractor's prompts with yes.
-        processInfo.Arguments = "-Y -w -r DATA\script.bms " & Chr(34) & UbuntuTextBox1.Text & Chr(34) & " " & Chr(34) & UbuntuTextBox2.Text & Chr(34)
+        processInfo.Arguments = "-Y -w -r " & Chr(34) & "DATA\script.bms" & Chr(34) & " " & Chr(34) & UbuntuTextBox1.Text & Chr(34) & " " & Chr(34) & UbuntuTextBox2.Text & Chr(34)
         processInfo.CreateNoWindow = True
         processInfo.WindowStyle = ProcessWindowStyle.Hidden
         Dim Proces As New Process()
