@@ -173,10 +173,8 @@ Public Class Form1
                 ' Opens the file with whatever program Windows associates with its extension.
                 Process.Start(UbuntuTextBox2.Text & ListBox2.SelectedItem)
             Else
-                If fil = True Then
-                    If root = True Then
-                        Process.Start(UbuntuTextBox2.Text & ListBox2.SelectedItem)
-                    End If
+                If fil = True And root = True Then
+                    Process.Start(UbuntuTextBox2.Text & ListBox2.SelectedItem)
                 Else
                     Process.Start(UbuntuTextBox2.Text & ListBox1.SelectedItem & ListBox2.SelectedItem)
                 End If
@@ -189,10 +187,8 @@ Public Class Form1
         reply = SaveFileDialog1.ShowDialog()
         If reply = Windows.Forms.DialogResult.OK Then
             If folders = True Then
-                If fil = True Then
-                    If root = True Then
-                        System.IO.File.Copy(UbuntuTextBox2.Text & ListBox2.SelectedItem, SaveFileDialog1.FileName, True)
-                    End If
+                If fil = True And root = True Then
+                    System.IO.File.Copy(UbuntuTextBox2.Text & ListBox2.SelectedItem, SaveFileDialog1.FileName, True)
                 Else
                     System.IO.File.Copy(UbuntuTextBox2.Text & ListBox1.SelectedItem & ListBox2.SelectedItem, SaveFileDialog1.FileName, True)
                 End If
@@ -226,6 +222,8 @@ Public Class Form1
         ' If the output has subdirectories, it is shown in folder mode: directories go to
         ' ListBox1, and any top-level files are kept in fils. Otherwise it is flat mode, where
         ' every file goes to ListBox2 and ListBox1 is disabled.
+        itms.Clear()
+        fils.Clear()
         If My.Computer.FileSystem.GetDirectories(UbuntuTextBox2.Text).Count <> 0 Then
             For Each foundFile As String In My.Computer.FileSystem.GetDirectories(UbuntuTextBox2.Text)
                 Dim i As String = foundFile
@@ -275,6 +273,8 @@ Public Class Form1
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        ListBox1.Items.Clear()
+        ListBox2.Items.Clear()
         If folders = True Then
             For Each i In itms
                 ListBox1.Items.Add(i)
@@ -397,6 +397,7 @@ Public Class Form1
     Private Sub UbuntuButtonGray4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UbuntuButtonGray4.Click
         If UbuntuTextBox2.Enabled = False Then
             Dim g As Boolean = False
+            back.Clear()
             For Each foundFile As String In My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text)
                 Dim ex As String = System.IO.Path.GetExtension(foundFile)
                 ' GetExtension of "a.png_backup" is ".png_backup". Removing "_backup" from it
@@ -467,11 +468,12 @@ restart:
     End Sub
 
     ''' <summary>
-    ''' Returns to the top-level files. ClearSelected can raise SelectedIndexChanged, which empties
-    ''' ListBox2 first.
+    ''' Returns to the top-level files. ClearSelected can raise SelectedIndexChanged, which lists
+    ''' them already, so ListBox2 is emptied before they are added.
     ''' </summary>
     Private Sub UbuntuButtonGray5_Click(sender As Object, e As EventArgs) Handles UbuntuButtonGray5.Click
         ListBox1.ClearSelected()
+        ListBox2.Items.Clear()
         If fil = True Then
             For Each m In fils
                 ListBox2.Items.Add(m)
