@@ -1,12 +1,12 @@
 ''' <summary>
-''' The theme controls of GM Editor's windows: a dark title bar, a light body and orange accents.
-''' Each one paints itself and may take a Transparent BackColor.
+''' The theme controls of GM Editor's windows: dark, with light text and orange accents. Each one
+''' paints itself and may take a Transparent BackColor.
 ''' </summary>
 Public MustInherit Class UbuntuControl
     Inherits Control
 
     Protected Shared ReadOnly Orange As Color = Color.FromArgb(233, 84, 32)
-    Protected Shared ReadOnly Body As Color = Color.FromArgb(242, 241, 240)
+    Protected Shared ReadOnly Bar As Color = Color.FromArgb(60, 59, 55)
 
     Sub New()
         SetStyle(ControlStyles.SupportsTransparentBackColor Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
@@ -18,26 +18,29 @@ Public MustInherit Class UbuntuControl
 End Class
 
 ''' <summary>
-''' Fills the borderless form: a title bar showing Text, by which the form is dragged.
+''' Fills the borderless form: a title bar showing Text, by which the form is dragged. The controls
+''' on it take its light ForeColor.
 ''' </summary>
 Public Class UbuntuTheme
     Inherits UbuntuControl
 
-    Const Bar As Integer = 28
+    Const Title As Integer = 28
     Private grip As Point?
 
+    Sub New()
+        ForeColor = Color.FromArgb(223, 219, 210)
+    End Sub
+
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-        e.Graphics.Clear(Body)
-        Using b As New SolidBrush(BackColor)
-            e.Graphics.FillRectangle(b, 0, 0, Width, Bar)
-        End Using
-        e.Graphics.FillRectangle(New SolidBrush(Orange), 0, Bar, Width, 2)
-        DrawText(e.Graphics, Text, New Rectangle(8, 0, Width - 16, Bar), Color.FromArgb(223, 219, 210), TextFormatFlags.Left)
+        e.Graphics.Clear(BackColor)
+        e.Graphics.FillRectangle(New SolidBrush(Bar), 0, 0, Width, Title)
+        e.Graphics.FillRectangle(New SolidBrush(Orange), 0, Title, Width, 2)
+        DrawText(e.Graphics, Text, New Rectangle(8, 0, Width - 16, Title), ForeColor, TextFormatFlags.Left)
         e.Graphics.DrawRectangle(Pens.Black, 0, 0, Width - 1, Height - 1)
     End Sub
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
-        If e.Button = MouseButtons.Left And e.Y < Bar Then grip = e.Location
+        If e.Button = MouseButtons.Left And e.Y < Title Then grip = e.Location
         MyBase.OnMouseDown(e)
     End Sub
 
@@ -64,7 +67,7 @@ Public Class UbuntuControlBox
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         Dim w As Integer = Width \ 3
-        Dim glyph As Pen = New Pen(Color.FromArgb(60, 59, 55), 1.5F)
+        Dim glyph As Pen = New Pen(Bar, 1.5F)
         For i As Integer = 0 To 2
             Dim r As New Rectangle(i * w + (w - 16) \ 2, (Height - 16) \ 2, 16, 16)
             e.Graphics.FillEllipse(New SolidBrush(If(i = 2, Orange, Color.FromArgb(160, 158, 152))), r)
@@ -140,9 +143,9 @@ Public Class UbuntuGroupBox
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
-        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(60, 59, 55)), 0, 0, Width, 22)
+        e.Graphics.FillRectangle(New SolidBrush(Bar), 0, 0, Width, 22)
         DrawText(e.Graphics, Text, New Rectangle(6, 0, Width - 12, 22), Orange, TextFormatFlags.Left)
-        e.Graphics.DrawRectangle(Pens.DarkGray, 0, 0, Width - 1, Height - 1)
+        e.Graphics.DrawRectangle(New Pen(Bar), 0, 0, Width - 1, Height - 1)
     End Sub
 End Class
 
