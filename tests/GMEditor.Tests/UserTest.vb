@@ -9,34 +9,76 @@ Public MustInherit Class UserTest
 
     Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
     ''' <summary>Every test works in this folder, made anew for it.</summary>
-    Protected ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "gmeditor-tests")
+    Protected ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "gmeditor-tests-" & Process.GetCurrentProcess().Id)
     Protected ReadOnly Out As String = Path.Combine(Dir, "out")
-    Protected ReadOnly Main As GM_Editor.Form1
+    Protected Main As GM_Editor.Form1
     ''' <summary>The texts of the message boxes shown since the last Click.</summary>
     Protected ReadOnly Said As New List(Of String)
     ReadOnly answers As New Queue(Of String)
     ReadOnly given As New Dictionary(Of Form, String)
-    ReadOnly driver As New Timer With {.Interval = 20}
+    ReadOnly tries As New Dictionary(Of Form, Integer)
+    Dim driver As Timer
+    Shared ReadOnly jobs As New Concurrent.BlockingCollection(Of Action)
+
+    ''' <summary>
+    ''' Mono's Windows Forms keeps part of its state in the first thread that uses it, so all the
+    ''' tests run on one thread, as the program's windows do.
+    ''' </summary>
+    Shared Sub New()
+        Dim ui As New Threading.Thread(Sub()
+                                           For Each job As Action In jobs.GetConsumingEnumerable()
+                                               job()
+                                           Next
+                                       End Sub)
+        ui.IsBackground = True
+        ui.Start()
+    End Sub
+
+    Protected Shared Sub OnUi(ByVal work As Action)
+        Dim failure As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
+        Using done As New Threading.ManualResetEventSlim()
+            jobs.Add(Sub()
+                         Try
+                             work()
+                         Catch e As Exception
+                             failure = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(e)
+                         End Try
+                         done.Set()
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then failure.Throw()
+    End Sub
 
     Sub New()
-        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         If Directory.Exists(Dir) Then Directory.Delete(Dir, True)
         Directory.CreateDirectory(Out)
-        AddHandler driver.Tick, AddressOf Answer
-        driver.Start()
-        Dim app As Object = GM_Editor.My.MyProject.Application
-        app.GetType().GetMethod("OnCreateMainForm", Hidden).Invoke(app, Nothing)
-        Main = GetType(ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", Hidden).GetValue(app)
-        Main.Show()
-        Application.DoEvents()
+        OnUi(Sub()
+                 Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                 Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+                 driver = New Timer With {.Interval = 20}
+                 AddHandler driver.Tick, AddressOf Answer
+                 driver.Start()
+                 Dim app As Object = GM_Editor.My.MyProject.Application
+                 app.GetType().GetMethod("OnCreateMainForm", Hidden).Invoke(app, Nothing)
+                 Main = GetType(ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", Hidden).GetValue(app)
+                 ' The file dialogs open in the test's folder, not in the last one Mono remembers,
+                 ' which may be gone.
+                 For Each d In Main.GetType().GetFields(Hidden).Select(Function(x) x.GetValue(Main)).OfType(Of FileDialog)()
+                     d.InitialDirectory = Dir
+                 Next
+                 Main.Show()
+                 Application.DoEvents()
+             End Sub)
     End Sub
 
     Sub Dispose() Implements IDisposable.Dispose
-        driver.Dispose()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Close()
-        Next
+        OnUi(Sub()
+                 driver.Dispose()
+                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                     f.Close()
+                 Next
+             End Sub)
         Directory.Delete(Dir, True)
     End Sub
 
@@ -58,17 +100,19 @@ Public MustInherit Class UserTest
                 Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Hidden)
                 If text IsNot Nothing Then Said.Add(text.GetValue(f))
                 given(f) = If(answers.Count > 0, answers.Dequeue(), "OK")
+                tries(f) = 0
             End If
-            ' A file dialog may not take its answer at once: it is given again until it closes. The
-            ' click is posted, so that a dialog it opens is answered too.
+            ' A file dialog may not take its answer at once: it is given again every tenth tick until
+            ' it closes, or cancelled when it never does, which fails the test instead of holding it.
+            ' The click is posted, so that a dialog it opens is answered too.
+            tries(f) += 1
+            If tries(f) Mod 10 <> 1 Then Continue For
+            Dim a As String = If(tries(f) > 250, "Cancel", given(f))
             Dim button As IButtonControl = f.AcceptButton
-            If given(f).Contains(Path.DirectorySeparatorChar) Then
-                ' It is first taken to the answer's folder: the one it opens in may be gone.
-                Dim folder As String = Path.GetDirectoryName(given(f))
-                Dim there As Boolean = Descendants(f).Any(Function(c) c.GetType().Name = "DirComboBox" And c.Text = Path.GetFileName(folder))
-                Descendants(f).OfType(Of ComboBox).First(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown).Text = If(there, given(f), folder)
+            If a.Contains(Path.DirectorySeparatorChar) Then
+                Descendants(f).OfType(Of ComboBox).First(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown).Text = a
             Else
-                button = Descendants(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = given(f))
+                button = Descendants(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = a)
             End If
             f.BeginInvoke(New Action(AddressOf button.PerformClick))
         Next
