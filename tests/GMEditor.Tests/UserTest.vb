@@ -102,11 +102,11 @@ Public MustInherit Class UserTest
                 given(f) = If(answers.Count > 0, answers.Dequeue(), "OK")
                 tries(f) = 0
             End If
-            ' A file dialog may not take its answer at once: it is given again every tenth tick until
-            ' it closes, or cancelled when it never does, which fails the test instead of holding it.
-            ' The click is posted, so that a dialog it opens is answered too.
+            ' A dialog is answered once it has settled, every tenth tick, as a file dialog may not take
+            ' its answer at once, and a file dialog that never closes is cancelled, which fails the
+            ' test instead of holding it. The click is posted, so that a dialog it opens is answered.
             tries(f) += 1
-            If tries(f) Mod 10 <> 1 Then Continue For
+            If tries(f) Mod 10 <> 0 Then Continue For
             Dim a As String = If(tries(f) > 250, "Cancel", given(f))
             Dim button As IButtonControl = f.AcceptButton
             If a.Contains(Path.DirectorySeparatorChar) Then
