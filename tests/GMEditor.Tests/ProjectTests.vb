@@ -69,8 +69,6 @@ Public Class ProjectTests
                  Click(Main.UbuntuButtonGray4)
                  Dim backups As GM_Editor.Form3 = GM_Editor.My.MyProject.Forms.Form3
                  Assert.Equal({"/0.wav", "/0.png"}.OrderBy(Function(i) i), Items(backups.ListBox1))
-                 Click(backups.UbuntuButtonOrange1)
-                 Assert.Equal({"Error."}, Said)
                  backups.ListBox1.SelectedItem = "/0.png"
                  Click(backups.UbuntuButtonOrange1)
                  Wait(Function() Not Main.BackgroundWorker3.IsBusy And Not Main.BackgroundWorker1.IsBusy)
@@ -80,6 +78,8 @@ Public Class ProjectTests
                  Click(Main.UbuntuButtonGray4)
                  backups = GM_Editor.My.MyProject.Forms.Form3
                  Assert.Equal({"/0.wav"}, Items(backups.ListBox1))
+                 Click(backups.UbuntuButtonOrange1)
+                 Assert.Equal({"Error."}, Said)
                  Raise(backups.UbuntuControlBox1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 55, 10, 0))
                  Wait(Function() Not Main.BackgroundWorker3.IsBusy And Not Main.BackgroundWorker1.IsBusy)
                  Assert.Equal(Bytes("new"), Entry("AUDO/0.wav"))
