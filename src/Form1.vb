@@ -217,6 +217,7 @@ Public Class Form1
             Proces.StartInfo = processInfo
             Proces.Start()
             Proces.WaitForExit()
+            Proces.Dispose()
             System.Threading.Thread.Sleep(1000)
         End If
         ' If the output has subdirectories, it is shown in folder mode: directories go to
@@ -264,6 +265,7 @@ Public Class Form1
         Proces.StartInfo = processInfo
         Proces.Start()
         Proces.WaitForExit()
+        Proces.Dispose()
         System.Threading.Thread.Sleep(2000)
     End Sub
 
@@ -370,10 +372,12 @@ Public Class Form1
                         ListBox1.Items.Add(i)
                     Next
                     If My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text).Count > 0 Then
+                        fil = True
                         If root = True Then
                             For Each foundFile As String In My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text)
                                 Dim i As String = foundFile
                                 i = i.Replace(UbuntuTextBox2.Text, "")
+                                fils.Add(i)
                                 ListBox2.Items.Add(i)
                             Next
                         End If

@@ -30,6 +30,9 @@ Public Class ProjectTests
                  Assert.False(Main.UbuntuTextBox1.Enabled Or Main.UbuntuTextBox2.Enabled)
                  Assert.Equal({"/TXTR"}, Items(Main.ListBox1))
                  Assert.Equal({"/notes.txt"}, Items(Main.ListBox2))
+                 Main.ListBox1.SelectedItem = "/TXTR"
+                 Click(Main.UbuntuButtonGray5)
+                 Assert.Equal({"/notes.txt"}, Items(Main.ListBox2))
                  Click(Main.UbuntuButtonGray2)
                  Assert.Equal({"A project is already open."}, Said)
              End Sub)
