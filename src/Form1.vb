@@ -76,9 +76,7 @@ Public Class Form1
         ' and "\a.png" here. That is why paths elsewhere are rebuilt by plain concatenation:
         ' "C:\out" & "\sprites" & "\a.png".
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text & ListBox1.SelectedItem)
-            Dim i As String = foundFile
-            i = i.Replace(UbuntuTextBox2.Text & ListBox1.SelectedItem, "")
-            ListBox2.Items.Add(i)
+            ListBox2.Items.Add(foundFile.Replace(UbuntuTextBox2.Text & ListBox1.SelectedItem, ""))
         Next
     End Sub
     Private Sub UbuntuButtonOrange4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UbuntuButtonOrange4.Click
@@ -227,24 +225,18 @@ Public Class Form1
         fils.Clear()
         If My.Computer.FileSystem.GetDirectories(UbuntuTextBox2.Text).Count <> 0 Then
             For Each foundFile As String In My.Computer.FileSystem.GetDirectories(UbuntuTextBox2.Text)
-                Dim i As String = foundFile
-                i = i.Replace(UbuntuTextBox2.Text, "")
-                itms.Add(i)
+                itms.Add(foundFile.Replace(UbuntuTextBox2.Text, ""))
             Next
             If My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text).Count > 0 Then
                 fil = True
                 For Each foundFile As String In My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text)
-                    Dim i As String = foundFile
-                    i = i.Replace(UbuntuTextBox2.Text, "")
-                    fils.Add(i)
+                    fils.Add(foundFile.Replace(UbuntuTextBox2.Text, ""))
                 Next
             End If
         Else
             folders = False
             For Each foundFile As String In My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text)
-                Dim i As String = foundFile
-                i = i.Replace(UbuntuTextBox2.Text, "")
-                itms.Add(i)
+                itms.Add(foundFile.Replace(UbuntuTextBox2.Text, ""))
             Next
         End If
     End Sub
@@ -367,16 +359,13 @@ Public Class Form1
                 ' directly on this thread.
                 If My.Computer.FileSystem.GetDirectories(UbuntuTextBox2.Text).Count <> 0 Then
                     For Each foundFile As String In My.Computer.FileSystem.GetDirectories(UbuntuTextBox2.Text)
-                        Dim i As String = foundFile
-                        i = i.Replace(UbuntuTextBox2.Text, "")
-                        ListBox1.Items.Add(i)
+                        ListBox1.Items.Add(foundFile.Replace(UbuntuTextBox2.Text, ""))
                     Next
                     If My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text).Count > 0 Then
                         fil = True
                         If root = True Then
                             For Each foundFile As String In My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text)
-                                Dim i As String = foundFile
-                                i = i.Replace(UbuntuTextBox2.Text, "")
+                                Dim i As String = foundFile.Replace(UbuntuTextBox2.Text, "")
                                 fils.Add(i)
                                 ListBox2.Items.Add(i)
                             Next
@@ -385,9 +374,7 @@ Public Class Form1
                 Else
                     folders = False
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text)
-                        Dim i As String = foundFile
-                        i = i.Replace(UbuntuTextBox2.Text, "")
-                        ListBox2.Items.Add(i)
+                        ListBox2.Items.Add(foundFile.Replace(UbuntuTextBox2.Text, ""))
                     Next
                 End If
             Else
