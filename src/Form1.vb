@@ -85,24 +85,24 @@ Public Class Form1
                 Dim reply As DialogResult
                 reply = OpenFileDialog2.ShowDialog()
                 If reply = Windows.Forms.DialogResult.OK Then
-                    Dim i As New System.IO.FileInfo(OpenFileDialog2.FileName)
-                    Dim il As Long = i.Length
-                    Dim t As New System.IO.FileInfo(UbuntuTextBox2.Text & ListBox1.SelectedItem & ListBox2.SelectedItem)
+                    Dim newFile As New System.IO.FileInfo(OpenFileDialog2.FileName)
+                    Dim newLength As Long = newFile.Length
+                    Dim target As New System.IO.FileInfo(UbuntuTextBox2.Text & ListBox1.SelectedItem & ListBox2.SelectedItem)
                     ' Picks the target whose size is checked. Root files in folder mode and all
                     ' files in flat mode sit directly under the output folder, without a ListBox1
                     ' part.
                     If fil = True Then
                         If root = True Then
-                            t = New System.IO.FileInfo(UbuntuTextBox2.Text & ListBox2.SelectedItem)
+                            target = New System.IO.FileInfo(UbuntuTextBox2.Text & ListBox2.SelectedItem)
                         End If
                     End If
                     If folders = False Then
-                        t = New System.IO.FileInfo(UbuntuTextBox2.Text & ListBox2.SelectedItem)
+                        target = New System.IO.FileInfo(UbuntuTextBox2.Text & ListBox2.SelectedItem)
                     End If
-                    Dim tl As Long = t.Length
+                    Dim targetLength As Long = target.Length
                     ' A replacement may be the same size as the original or smaller, never larger.
                     ' Equal lengths pass.
-                    If il <= tl Then
+                    If newLength <= targetLength Then
                         If folders = True Then
                             ' The backup always goes to the top of the output folder, named after
                             ' the entry plus "_backup", for example "C:\out\a.png_backup".
@@ -125,18 +125,18 @@ Public Class Form1
                 Dim reply As DialogResult
                 reply = OpenFileDialog2.ShowDialog()
                 If reply = Windows.Forms.DialogResult.OK Then
-                    Dim i As New System.IO.FileInfo(OpenFileDialog2.FileName)
-                    Dim il As Long = i.Length
+                    Dim newFile As New System.IO.FileInfo(OpenFileDialog2.FileName)
+                    Dim newLength As Long = newFile.Length
                     ' The one chosen file is copied over every selected entry. Entries smaller
                     ' than it are skipped without any message, yet the closing message is shown
                     ' anyway.
                     For Each m In ListBox2.SelectedItems
-                        Dim t As New System.IO.FileInfo(UbuntuTextBox2.Text & ListBox1.SelectedItem & m)
+                        Dim target As New System.IO.FileInfo(UbuntuTextBox2.Text & ListBox1.SelectedItem & m)
                         If folders = False Then
-                            t = New System.IO.FileInfo(UbuntuTextBox2.Text & m)
+                            target = New System.IO.FileInfo(UbuntuTextBox2.Text & m)
                         End If
-                        Dim tl As Long = t.Length
-                        If il <= tl Then
+                        Dim targetLength As Long = target.Length
+                        If newLength <= targetLength Then
                             If folders = True Then
                                 System.IO.File.Copy(UbuntuTextBox2.Text & ListBox1.SelectedItem & m, UbuntuTextBox2.Text & m & "_backup", True)
                                 System.IO.File.Copy(OpenFileDialog2.FileName, UbuntuTextBox2.Text & ListBox1.SelectedItem & m, True)
@@ -201,7 +201,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub BackgroundWorker1_DoWork_1(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         If extr = True Then
             ' The relative path is resolved against the working directory, not the executable's
             ' folder.
@@ -387,7 +387,7 @@ Public Class Form1
 
     Private Sub UbuntuButtonGray4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UbuntuButtonGray4.Click
         If UbuntuTextBox2.Enabled = False Then
-            Dim g As Boolean = False
+            Dim found As Boolean = False
             back.Clear()
             For Each foundFile As String In My.Computer.FileSystem.GetFiles(UbuntuTextBox2.Text)
                 Dim ex As String = System.IO.Path.GetExtension(foundFile)
@@ -397,10 +397,10 @@ Public Class Form1
                     foundFile = foundFile.Replace(UbuntuTextBox2.Text, "")
                     foundFile = foundFile.Replace(ex, ex.Replace("_backup", ""))
                     back.Add(foundFile)
-                    g = True
+                    found = True
                 End If
             Next
-            If g = True Then
+            If found = True Then
                 ' Form3 is shown modeless. BackgroundWorker3 only waits for it to close, and the
                 ' restore runs in its completed handler.
                 Form3.Show()
