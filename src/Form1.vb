@@ -208,7 +208,7 @@ Public Class Form1
             Dim processInfo As ProcessStartInfo = New ProcessStartInfo("DATA\quickbms.exe")
             ' -o lets the extractor overwrite files that already exist in the output folder. The
             ' quotes keep each path as one argument, with its spaces and backslashes.
-            processInfo.Arguments = "-o " & Chr(34) & "DATA\script.bms" & Chr(34) & " " & Chr(34) & UbuntuTextBox1.Text & Chr(34) & " " & Chr(34) & UbuntuTextBox2.Text & Chr(34)
+            processInfo.Arguments = "-o " & ControlChars.Quote & "DATA\script.bms" & ControlChars.Quote & " " & ControlChars.Quote & UbuntuTextBox1.Text & ControlChars.Quote & " " & ControlChars.Quote & UbuntuTextBox2.Text & ControlChars.Quote
             processInfo.CreateNoWindow = True
             processInfo.WindowStyle = ProcessWindowStyle.Hidden
             Dim Proces As New Process()
@@ -250,7 +250,7 @@ Public Class Form1
         Dim processInfo As ProcessStartInfo = New ProcessStartInfo("DATA\quickbms.exe")
         ' -r writes the extracted folder's files back into the data file, -w opens that file for
         ' writing, and -Y answers the extractor's prompts with yes.
-        processInfo.Arguments = "-Y -w -r " & Chr(34) & "DATA\script.bms" & Chr(34) & " " & Chr(34) & UbuntuTextBox1.Text & Chr(34) & " " & Chr(34) & UbuntuTextBox2.Text & Chr(34)
+        processInfo.Arguments = "-Y -w -r " & ControlChars.Quote & "DATA\script.bms" & ControlChars.Quote & " " & ControlChars.Quote & UbuntuTextBox1.Text & ControlChars.Quote & " " & ControlChars.Quote & UbuntuTextBox2.Text & ControlChars.Quote
         processInfo.CreateNoWindow = True
         processInfo.WindowStyle = ProcessWindowStyle.Hidden
         Dim Proces As New Process()

@@ -125,7 +125,7 @@ Module Quickbms
     Function ReadString(ByVal length As Integer) As String
         Dim b(length - 1) As Byte
         data.Read(b, 0, length)
-        Return Text.Encoding.ASCII.GetString(b).Split(Chr(0))(0)
+        Return Text.Encoding.ASCII.GetString(b).Split(ControlChars.NullChar)(0)
     End Function
 
     Function Local(ByVal name As String) As String
